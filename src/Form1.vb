@@ -1,6 +1,6 @@
 Imports System.IO
 Public Class Form1
-    Dim TekstZmieniony As Boolean = False
+    Friend TekstZmieniony As Boolean = False
 
     Public Sub New()
         InitializeComponent()
@@ -74,7 +74,7 @@ Public Class Form1
     Private Sub OtwórzToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OtwórzToolStripMenuItem.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim nazwa As String = OpenFileDialog1.FileName
-            TextBox1.Lines = CzytajPlikTekstowy(nazwa)
+            TextBox1.Lines = If(CzytajPlikTekstowy(nazwa), New String() {})
             ' The status bar shows only the text after the last backslash, so "C:\a\b.txt" gives
             ' "b.txt". With no backslash the index is -1 and the whole name is kept.
             Dim pozDelimitera As Integer = nazwa.LastIndexOf("\")
@@ -207,7 +207,7 @@ Public Class Form1
                 sr = Nothing
                 Exit Sub
             End If
-            e.Graphics.DrawString(linia, fnt, Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top + (i * lineHeight))
+            e.Graphics.DrawString(linia, fnt, Brushes.Black, e.MarginBounds.Left, e.MarginBounds.Top + ((i - 1) * lineHeight))
         Next
     End Sub
 
@@ -217,6 +217,14 @@ Public Class Form1
 
     Private Sub podglądWydrukuToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles podglądWydrukuToolStripMenuItem.Click
         PrintPreviewDialog1.ShowDialog()
+    End Sub
+
+    Private Sub drukujToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If PrintDialog1.ShowDialog() = DialogResult.OK Then
+            ' The preview leaves its own controller on the document; the print goes to the printer.
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController()
+            BackgroundWorker1.RunWorkerAsync()
+        End If
     End Sub
 
     ''' <summary>
