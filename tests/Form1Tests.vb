@@ -22,8 +22,12 @@ Public Class Form1Tests
         t.Start()
     End Sub
 
-    Private Shared Function Wynik(odpowiedz As DialogResult) As Action(Of Form)
-        Return Sub(okno) okno.DialogResult = odpowiedz
+    ''' <summary>Closes the dialog with the result, noting it in okna where that is given.</summary>
+    Private Shared Function Wynik(odpowiedz As DialogResult, Optional okna As List(Of Form) = Nothing) As Action(Of Form)
+        Return Sub(okno)
+                   okna?.Add(okno)
+                   okno.DialogResult = odpowiedz
+               End Sub
     End Function
 
     Private Shared Function Plik(nazwa As String) As Action(Of Form)
@@ -72,17 +76,13 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Otworz_PlikNieczytelny_KomunikatIPustyTekst()
-        Dim tresc As String = Nothing
+        Dim okna As New List(Of Form)
         Using f As New Form1()
             f.Show()
             f.TextBox1.Text = "edycja"
-            Odpowiedz(Nothing, Plik("/proc/self/mem"),
-                      Sub(okno)
-                          tresc = Komunikat(okno)
-                          okno.DialogResult = DialogResult.OK
-                      End Sub)
+            Odpowiedz(Nothing, Plik("/proc/self/mem"), Wynik(DialogResult.OK, okna))
             f.OtwórzToolStripMenuItem.PerformClick()
-            Assert.StartsWith("Błąd odczytu pliku /proc/self/mem (", tresc)
+            Assert.StartsWith("Błąd odczytu pliku /proc/self/mem (", Komunikat(okna.Single()))
             Assert.Equal("", f.TextBox1.Text)
             Assert.Equal("/proc/self/mem", f.ToolStripStatusLabel1.Text)
             Assert.False(f.TekstZmieniony)
@@ -118,17 +118,13 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub Zamknij_PytaJakZamkniecieOkna()
-        Dim tresc As String = Nothing
+        Dim okna As New List(Of Form)
         Using f As New Form1()
             f.Show()
             f.TextBox1.Text = "edycja"
-            Odpowiedz(Nothing,
-                      Sub(okno)
-                          tresc = Komunikat(okno)
-                          okno.DialogResult = DialogResult.Cancel
-                      End Sub)
+            Odpowiedz(Nothing, Wynik(DialogResult.Cancel, okna))
             f.ZamknijToolStripMenuItem.PerformClick()
-            Assert.Equal("Czy zapisać zmiany w edytowanym dokumencie?", tresc)
+            Assert.Equal("Czy zapisać zmiany w edytowanym dokumencie?", Komunikat(okna.Single()))
             Assert.False(f.IsDisposed)
         End Using
     End Sub
@@ -239,33 +235,25 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub UstawieniaStrony_OtwieraOknoDlaDrukowanegoDokumentu()
-        Dim otwarte As Form = Nothing
+        Dim okna As New List(Of Form)
         Using f As New Form1()
             f.Show()
-            Odpowiedz(Nothing,
-                      Sub(okno)
-                          otwarte = okno
-                          okno.DialogResult = DialogResult.Cancel
-                      End Sub)
+            Odpowiedz(Nothing, Wynik(DialogResult.Cancel, okna))
             f.ustawieniaStronyToolStripMenuItem.PerformClick()
-            Assert.NotNull(otwarte)
+            Assert.Single(okna)
             Assert.Same(f.PrintDocument1, f.PageSetupDialog1.Document)
         End Using
     End Sub
 
     <Fact>
     Public Sub PodgladWydruku_PokazujePodgladDokumentu()
-        Dim otwarte As Form = Nothing
+        Dim okna As New List(Of Form)
         Using f As New Form1()
             f.Show()
             f.TextBox1.Text = "tekst"
-            Odpowiedz(Nothing,
-                      Sub(okno)
-                          otwarte = okno
-                          okno.Close()
-                      End Sub)
+            Odpowiedz(Nothing, Wynik(DialogResult.Cancel, okna))
             f.podglądWydrukuToolStripMenuItem.PerformClick()
-            Assert.Same(f.PrintPreviewDialog1, otwarte)
+            Assert.Same(f.PrintPreviewDialog1, okna.Single())
             Assert.Same(f.PrintDocument1, f.PrintPreviewDialog1.Document)
         End Using
     End Sub
