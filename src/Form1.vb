@@ -25,6 +25,8 @@ Public Class Form1
                 Case DialogResult.Yes
 
                     ZapiszJakoToolStripMenuItem_Click(Nothing, Nothing)
+                    ' A save cancelled in its dialog leaves the flag set and the window open.
+                    e.Cancel = TekstZmieniony
                 Case DialogResult.No
                 Case DialogResult.Cancel
                     e.Cancel = True
@@ -74,7 +76,9 @@ Public Class Form1
     Private Sub OtwórzToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OtwórzToolStripMenuItem.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim nazwa As String = OpenFileDialog1.FileName
-            TextBox1.Lines = If(CzytajPlikTekstowy(nazwa), New String() {})
+            Dim linie As String() = CzytajPlikTekstowy(nazwa)
+            If linie Is Nothing Then Exit Sub
+            TextBox1.Lines = linie
             ' The status bar shows only the text after the last backslash, so "C:\a\b.txt" gives
             ' "b.txt". With no backslash the index is -1 and the whole name is kept.
             Dim pozDelimitera As Integer = nazwa.LastIndexOf("\")
@@ -157,7 +161,8 @@ Public Class Form1
     Dim sr As StringReader = Nothing
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim fnt As Font = TextBox1.Font
+        ' The print worker reads the text box through Invoke, on the box's own thread.
+        Dim fnt As Font = TextBox1.Invoke(New Func(Of Font)(Function() TextBox1.Font))
         Dim lineHeight As Integer = CInt(fnt.GetHeight(e.Graphics))
         ' This is integer division: a 900-unit margin height with 20-unit lines gives 45 lines per
         ' page.
@@ -166,7 +171,7 @@ Public Class Form1
         ' PrintPage calls continue reading where the previous page stopped.
         If IsNothing(sr) Then
             Dim text As String = ""
-            For Each line As String In TextBox1.Lines
+            For Each line As String In TextBox1.Invoke(New Func(Of String())(Function() TextBox1.Lines))
                 Dim lineSize As SizeF = e.Graphics.MeasureString(line, fnt)
                 Dim lineWidth As Single = lineSize.Width
                 If lineWidth < e.MarginBounds.Width Then

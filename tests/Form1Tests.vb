@@ -75,7 +75,7 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Otworz_PlikNieczytelny_KomunikatIPustyTekst()
+    Public Sub Otworz_PlikNieczytelny_KomunikatIZostawiaTekst()
         Dim okna As New List(Of Form)
         Using f As New Form1()
             f.Show()
@@ -83,9 +83,9 @@ Public Class Form1Tests
             Odpowiedz(Nothing, Plik("/proc/self/mem"), Wynik(DialogResult.OK, okna))
             f.OtwórzToolStripMenuItem.PerformClick()
             Assert.StartsWith("Błąd odczytu pliku /proc/self/mem (", Komunikat(okna.Single()))
-            Assert.Equal("", f.TextBox1.Text)
-            Assert.Equal("/proc/self/mem", f.ToolStripStatusLabel1.Text)
-            Assert.False(f.TekstZmieniony)
+            Assert.Equal("edycja", f.TextBox1.Text)
+            Assert.Equal("Brak pliku", f.ToolStripStatusLabel1.Text)
+            Assert.True(f.TekstZmieniony)
         End Using
     End Sub
 
@@ -136,6 +136,9 @@ Public Class Form1Tests
             f.Show()
             f.TextBox1.Text = "zmiana"
             Odpowiedz(Nothing, Wynik(DialogResult.Cancel))
+            f.Close()
+            Assert.True(f.Visible)
+            Odpowiedz(Nothing, Wynik(DialogResult.Yes), Wynik(DialogResult.Cancel))
             f.Close()
             Assert.True(f.Visible)
             Odpowiedz(Nothing, Wynik(DialogResult.Yes), Plik(nazwa))
@@ -267,6 +270,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub Wydruk_DzieliNaStronyWMarginesachIBudujeTekstOdNowa()
         Using f As New Form1()
+            f.Show()
             Dim wydruk = Strony(f, String.Join(vbCrLf, Enumerable.Range(1, 200).Select(Function(i) "linia " & i)))
             Assert.True(wydruk.Length > 1)
             Dim brzeg = f.PrintDocument1.DefaultPageSettings.Margins
@@ -280,6 +284,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub Wydruk_ZawijaPrzyOstatniejSpacjiATnieSlowoBezSpacji()
         Using f As New Form1()
+            f.Show()
             f.TextBox1.Font = New Font(FontFamily.GenericMonospace, 10)
             Dim znak As Single
             Using g = Graphics.FromImage(New Bitmap(1, 1))
