@@ -54,17 +54,17 @@ Public Class Form1
     ''' </summary>
     Public Shared Function CzytajPlikTekstowy(ByVal nazwaPliku As String) _
         As String()
-        Dim l As New List(Of String)
+        Dim linie As New List(Of String)
         Try
             Using sr As New StreamReader(nazwaPliku)
                 Dim line As String
                 line = sr.ReadLine()
                 While Not (line Is Nothing)
-                    l.Add(line)
+                    linie.Add(line)
                     line = sr.ReadLine()
                 End While
                 sr.Close()
-                Return l.ToArray()
+                Return linie.ToArray()
             End Using
         Catch e As Exception
             MessageBox.Show("Błąd odczytu pliku " & _
