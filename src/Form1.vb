@@ -172,8 +172,7 @@ Public Class Form1
         If IsNothing(sr) Then
             Dim text As String = ""
             For Each line As String In TextBox1.Invoke(New Func(Of String())(Function() TextBox1.Lines))
-                Dim lineSize As SizeF = e.Graphics.MeasureString(line, fnt)
-                Dim lineWidth As Single = lineSize.Width
+                Dim lineWidth As Single = e.Graphics.MeasureString(line, fnt).Width
                 If lineWidth < e.MarginBounds.Width Then
                     text &= line & vbCrLf
                 Else
